@@ -1,7 +1,6 @@
 Namespace My
 
-    'NOTE: This file is auto-generated; do not modify it directly. To make changes,
-    ' or if you encounter build errors in this file, go to the Project Designer.
+    ' The application framework's options, and Form1 as the main form.
     Partial Friend Class MyApplication
 
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
