@@ -20,10 +20,9 @@ Public Class Form1
 
             strData = txtDia.Text & "-" & txtMes.Text & "-" & txtAno.Text
 
-            ' Convert.ToDateTime reads the string in the current thread culture, not in ptBR, so
-            ' that culture decides which part counts as day and month. Invalid input such as day
-            ' 31 in a 30-day month throws here.
-            dtAtual = Convert.ToDateTime(strData)
+            ' Convert.ToDateTime reads the string in ptBR, so it is day, month and year whatever
+            ' the system culture is. Invalid input such as day 31 in a 30-day month throws here.
+            dtAtual = Convert.ToDateTime(strData, ptBR)
 
             dia = dtAtual.Day
             ' Despite its name, mes holds the year, which is spelled out last.

@@ -65,15 +65,24 @@ Public Class Form1Tests
         Assert.Equal("Converte Datas para Extenso", titulo)
     End Sub
 
-    <Fact>
-    Sub ConvertWritesTheDateInWords()
-        Using form = NovaJanela()
-            form.txtDia.Text = "15"
-            form.txtMes.Text = "12"
-            form.txtAno.Text = "2026"
-            form.btnConverter.PerformClick()
-            Assert.Equal("Terça-Feira,Quinze  de Dezembro de Dois Mil e Vinte e Seis ", form.txtResultado.Text)
-        End Using
+    ' The date is read as day, month and year whatever the system culture is.
+    <Theory>
+    <InlineData("pt-BR", "15", "12", "Terça-Feira,Quinze  de Dezembro de Dois Mil e Vinte e Seis ")>
+    <InlineData("en-US", "5", "3", "Quinta-Feira,Cinco  de Março de Dois Mil e Vinte e Seis ")>
+    Sub ConvertWritesTheDateInWords(cultura As String, dia As String, mes As String, esperado As String)
+        Dim anterior = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo(cultura)
+        Try
+            Using form = NovaJanela()
+                form.txtDia.Text = dia
+                form.txtMes.Text = mes
+                form.txtAno.Text = "2026"
+                form.btnConverter.PerformClick()
+                Assert.Equal(esperado, form.txtResultado.Text)
+            End Using
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = anterior
+        End Try
     End Sub
 
     <Theory>
