@@ -2,8 +2,8 @@ Imports System.Globalization
 
 Public Class Form1
     Private Sub btnConverter_Click(sender As Object, e As EventArgs) Handles btnConverter.Click
-        Dim mes As Integer
-        Dim meses As String
+        Dim ano As Integer
+        Dim anos As String
         Dim strData As String
         Dim retorno As String
         Try
@@ -25,15 +25,14 @@ Public Class Form1
             dtAtual = Convert.ToDateTime(strData, ptBR)
 
             dia = dtAtual.Day
-            ' Despite its name, mes holds the year, which is spelled out last.
-            mes = dtAtual.Year
+            ano = dtAtual.Year
 
             dias = getInteiroPorExtenso(dia)
-            meses = getInteiroPorExtenso(mes)
+            anos = getInteiroPorExtenso(ano)
             dsMes = ptBR.TextInfo.ToTitleCase(dtFormatada.GetMonthName(dtAtual.Month))
             dsSemana = ptBR.TextInfo.ToTitleCase(dtFormatada.GetDayName(dtAtual.DayOfWeek))
 
-            retorno = dsSemana & "," & dias & " de " & dsMes & " de " & meses
+            retorno = dsSemana & "," & dias & " de " & dsMes & " de " & anos
 
             txtResultado.Text = retorno
 
