@@ -55,7 +55,6 @@ Public Class Form1
             Dim dezenas As String
             Dim centenas As String
             Dim mil As Integer
-            _numero = Int(_numero)
             Select Case _numero
                 Case Is < 0
                     Throw New Exception("Valor inválido")
@@ -126,7 +125,6 @@ Public Class Form1
     Public Function getMesPorExtenso(ByVal _numero As Integer) As String
         Try
             Dim resultado As String
-            _numero = Int(_numero)
             Select Case _numero
                 Case Is < 0
                     Throw New Exception("Valor inválido")

@@ -1,6 +1,6 @@
 Imports System.Reflection
 
-' Each test builds Form1 as the program does and runs one of the jobs of ../shared/JOBS.md.
+' Each test builds Form1 as the program does and runs one of the program's jobs.
 ' Run under Xvfb with a window manager, in the pt-BR culture (see README).
 Public Class Form1Tests
 
